@@ -11,5 +11,7 @@ namespace ConceptComTimeSurvey {
         [System.Diagnostics.DebuggerHiddenAttribute()]
         [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.InternalCall, MethodCodeType=System.Runtime.CompilerServices.MethodCodeType.Runtime)]
         public virtual extern void RestoreOriginal() ;
+        
+        public virtual extern event ConceptComTimeSurvey.__cptTimeSurveyQty_ChangeRilRightEventHandler ChangeRilRight;
     }
 }

@@ -17,7 +17,7 @@ Module Main
   Private ReadOnly _awsBucketName As String = "lorvidor-s3nd"
 
 
-  Private ReadOnly _slackWebhookUrl As String = "<slack-webhook-url>"
+  Private ReadOnly _slackWebhookUrl As String = If(System.Environment.GetEnvironmentVariable("SLACK_WEBHOOK_URL"), "<slack-webhook-url>")
 
   Private ReadOnly _partSize As Long = 5 * CLng(2 ^ 20)
 

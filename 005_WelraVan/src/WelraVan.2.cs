@@ -325,6 +325,13 @@ namespace WelraVan
     [return: MarshalAs(UnmanagedType.BStr)]
     public virtual extern string xnFormatFileName(
       [In, MarshalAs(UnmanagedType.BStr)] string sFileName);
+    public virtual extern event __xnDialogs_WMCommandEventHandler __xnDialogs_Event_WMCommand;
+    public virtual extern event __xnDialogs_InitDialogEventHandler __xnDialogs_Event_InitDialog;
+    public virtual extern event __xnDialogs_FileChangeEventHandler __xnDialogs_Event_FileChange;
+    public virtual extern event __xnDialogs_FolderChangeEventHandler __xnDialogs_Event_FolderChange;
+    public virtual extern event __xnDialogs_DialogOKEventHandler DialogOK;
+    public virtual extern event __xnDialogs_TypeChangeEventHandler __xnDialogs_Event_TypeChange;
+    public virtual extern event __xnDialogs_DialogCloseEventHandler __xnDialogs_Event_DialogClose;
   }
 
   [ClassInterface(ClassInterfaceType.None)]
