@@ -229,12 +229,13 @@ public sealed class Engine : IDisposable
                     foreach (var row in rows)
                         NonQuery($"INSERT INTO temp.\"{table}\" VALUES ({string.Join(", ", row.Select((_, i) => "@c" + i))})",
                             row.Select((v, i) => ("@c" + i, v)).ToArray());
-                    _response.Done(0x11, rows.Count);
+                    _response.Done(0x11, rows.Count, 0xC3);
                 }
-                else _response.Done(0x11, NonQuery(Translate(tokens), Bound(tokens)));
+                else _response.Done(0x11, NonQuery(Translate(tokens), Bound(tokens)), 0xC3);
                 break;
             case "UPDATE": case "DELETE": case "DROP":
-                _response.Done(0x11, NonQuery(Translate(tokens), Bound(tokens)));
+                var affected = NonQuery(Translate(tokens), Bound(tokens));
+                _response.Done(0x11, affected, (ushort)(keyword == "UPDATE" ? 0xC5 : keyword == "DELETE" ? 0xC4 : 0xC6));
                 break;
             case "CREATE": Create(tokens); break;
             case "EXEC": case "EXECUTE":

@@ -339,12 +339,13 @@ public sealed class Tokens
         _writer.Write(1);
     }
 
-    /// <summary>DONE: status 0x01 more, 0x02 error, 0x10 count, 0x20 attention.</summary>
-    public void Done(ushort status, long rowCount)
+    /// <summary>DONE: status 0x01 more, 0x02 error, 0x10 count, 0x20 attention; the command 0xC1 SELECT,
+    /// 0xC3 INSERT, 0xC4 DELETE, 0xC5 UPDATE (the client counts affected rows of all but SELECT).</summary>
+    public void Done(ushort status, long rowCount, ushort command = 0xC1)
     {
         _writer.Write((byte)0xFD);
         _writer.Write(status);
-        _writer.Write((ushort)0xC1);
+        _writer.Write(command);
         _writer.Write(rowCount);
     }
 
