@@ -37,7 +37,6 @@ Public Class RDOSession
   End Sub
 
   Public Function GetDefaultFolder(FolderType As rdoDefaultFolders) As RDOFolder
-    If _profile Is Nothing Then Throw New COMException("MAPI_E_NOT_INITIALIZED: not logged on", &H80040605)
     Return New RDOFolder(Path.Combine(_profile, "Outbox"))
   End Function
 

@@ -87,7 +87,7 @@ public sealed class Engine : IDisposable
 {
     private static readonly HashSet<string> StatementKeywords = new(StringComparer.OrdinalIgnoreCase)
     {
-        "SELECT", "INSERT", "UPDATE", "DELETE", "CREATE", "DROP", "DECLARE", "SET", "IF", "ELSE", "BEGIN", "END",
+        "SELECT", "INSERT", "UPDATE", "DELETE", "CREATE", "DECLARE", "SET", "IF", "ELSE", "BEGIN", "END",
         "EXEC", "EXECUTE", "BACKUP", "RAISERROR", "RECONFIGURE",
     };
 
@@ -233,9 +233,9 @@ public sealed class Engine : IDisposable
                 }
                 else _response.Done(0x11, NonQuery(Translate(tokens), Bound(tokens)), 0xC3);
                 break;
-            case "UPDATE": case "DELETE": case "DROP":
+            case "UPDATE": case "DELETE":
                 var affected = NonQuery(Translate(tokens), Bound(tokens));
-                _response.Done(0x11, affected, (ushort)(keyword == "UPDATE" ? 0xC5 : keyword == "DELETE" ? 0xC4 : 0xC6));
+                _response.Done(0x11, affected, (ushort)(keyword == "UPDATE" ? 0xC5 : 0xC4));
                 break;
             case "CREATE": Create(tokens); break;
             case "EXEC": case "EXECUTE":
@@ -317,7 +317,6 @@ public sealed class Engine : IDisposable
                     [[path != null && File.Exists(path), path != null && Directory.Exists(path), parent != null && Directory.Exists(parent)]]);
             case "sp_configure":
                 NonQuery("UPDATE sys.configurations SET value = @value WHERE name = @name", [("@name", Argument(0)), ("@value", Argument(1))]);
-                _response.Error($"Configuration option '{Argument(0)}' changed. Run the RECONFIGURE statement to install.", 0, 15457);
                 return (null, null);
             case "xp_cmdshell":
                 var command = Regex.Match(Argument(0)?.ToString() ?? "", "^del \"(.+)\"$", RegexOptions.IgnoreCase);
@@ -344,7 +343,6 @@ public sealed class Engine : IDisposable
         if (string.IsNullOrEmpty(folder) || !Directory.Exists(folder))
             throw new SqlError($"Cannot open backup device '{path}'. Operating system error 3(The system cannot find the path specified.).", 16, 3201);
         File.Copy(FilePath(database), path, true);
-        _response.Error($"BACKUP DATABASE successfully processed database '{database}'.", 0, 3014);
     }
 
     private void RaiseError(List<Token> tokens)

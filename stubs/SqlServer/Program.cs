@@ -220,35 +220,13 @@ public sealed record Value(SqlType Type, object Data)
                     },
                 };
             }
-            case 0xE7: case 0xEF: case 0xA7: case 0xAF:
+            case 0xE7:
             {
                 var maxLength = reader.ReadUInt16();
                 reader.ReadBytes(5);
-                var encoding = type is 0xE7 or 0xEF ? Encoding.Unicode : Encoding.Latin1;
-                if (maxLength == 0xFFFF) return new Value(SqlType.NVarChar, ReadPlp(reader, encoding));
+                if (maxLength == 0xFFFF) return new Value(SqlType.NVarChar, ReadPlp(reader));
                 var length = reader.ReadUInt16();
-                return new Value(SqlType.NVarChar, length == 0xFFFF ? null : encoding.GetString(reader.ReadBytes(length)));
-            }
-            case 0x63: case 0x23:
-            {
-                reader.ReadInt32();
-                reader.ReadBytes(5);
-                var length = reader.ReadInt32();
-                var encoding = type == 0x63 ? Encoding.Unicode : Encoding.Latin1;
-                return new Value(SqlType.NVarChar, length == -1 ? null : encoding.GetString(reader.ReadBytes(length)));
-            }
-            case 0x6A: case 0x6C:
-            {
-                reader.ReadByte();
-                reader.ReadByte();
-                var scale = reader.ReadByte();
-                var length = reader.ReadByte();
-                if (length == 0) return new Value(SqlType.Float, null);
-                var positive = reader.ReadByte() == 1;
-                var bytes = reader.ReadBytes(length - 1);
-                var number = new System.Numerics.BigInteger(bytes.Concat(new byte[] { 0 }).ToArray());
-                var result = (double)number / Math.Pow(10, scale);
-                return new Value(SqlType.Float, positive ? result : -result);
+                return new Value(SqlType.NVarChar, length == 0xFFFF ? null : Encoding.Unicode.GetString(reader.ReadBytes(length)));
             }
             default:
                 throw new NotSupportedException($"Parameter type 0x{type:X2} is not supported.");
@@ -261,12 +239,12 @@ public sealed record Value(SqlType Type, object Data)
         return Epoch.AddDays(reader.ReadInt32()).AddMilliseconds(Math.Round(reader.ReadUInt32() * 10 / 3.0));
     }
 
-    private static string ReadPlp(BinaryReader reader, Encoding encoding)
+    private static string ReadPlp(BinaryReader reader)
     {
         if (reader.ReadUInt64() == ulong.MaxValue) return null;
         var data = new MemoryStream();
         for (var chunk = reader.ReadInt32(); chunk > 0; chunk = reader.ReadInt32()) data.Write(reader.ReadBytes(chunk));
-        return encoding.GetString(data.ToArray());
+        return Encoding.Unicode.GetString(data.ToArray());
     }
 }
 

@@ -14,10 +14,10 @@ Public Class MailClientTests
     _servers.Sql(_database, File.ReadAllText(Path.Combine(servers.Root, Folder, "Schema.sql")))
   End Sub
 
-  Private Function Mail(state As Integer, Optional user As String = "mario", Optional subject As String = "Hello") As Integer
+  Private Function Mail(state As Integer, Optional user As String = "mario") As Integer
     _servers.Sql(_database, "INSERT INTO SYS_MCL (MCSUB, MCBOD, MCRTF, MCDTO, MCDCC, MCDCN, MCIMP, MCSTA, USINS, DTINS) " &
-                 "VALUES (@subject, '<p>Hi <img src=""cid:logo""></p>', 0, 'a@x.it|b@x.it', 'c@x.it', 'd@x.it', 2, @state, @user, @date)",
-                 "@subject", subject, "@state", state, "@user", user, "@date", Date.Now)
+                 "VALUES ('Hello', '<p>Hi <img src=""cid:logo""></p>', 0, 'a@x.it|b@x.it', 'c@x.it', 'd@x.it', 2, @state, @user, @date)",
+                 "@state", state, "@user", user, "@date", Date.Now)
     Return DirectCast(_servers.Sql(_database, "SELECT MAX(RECORD_ID) AS ID FROM SYS_MCL").Rows(0)(0), Integer)
   End Function
 
