@@ -7,6 +7,7 @@ Partial Class Main
     Protected Overrides Sub Dispose(ByVal disposing As Boolean)
         Try
             If disposing AndAlso components IsNot Nothing Then
+                NotifyIcon.Visible = False
                 components.Dispose()
             End If
         Finally

@@ -102,6 +102,7 @@ Public Class RDOMail
     _message.From = New MailAddress(Environment.UserName & "@localhost")
     _message.Subject = Subject
     If BodyFormat = 3 Then
+      _message.Body = ""
       _message.AlternateViews.Add(AlternateView.CreateAlternateViewFromString(If(RTFBody, ""), Nothing, "text/rtf"))
     Else
       _message.Body = HTMLBody

@@ -14,11 +14,21 @@ Public Class MailClientTests
     _servers.Sql(_database, File.ReadAllText(Path.Combine(servers.Root, Folder, "Schema.sql")))
   End Sub
 
-  Private Function Mail(state As Integer, Optional user As String = "mario") As Integer
+  ''' <summary>Queues an HTML mail, or a rich text one where rtf is given.</summary>
+  Private Function Mail(state As Integer, Optional user As String = "mario", Optional rtf As String = Nothing) As Integer
     _servers.Sql(_database, "INSERT INTO SYS_MCL (MCSUB, MCBOD, MCRTF, MCDTO, MCDCC, MCDCN, MCIMP, MCSTA, USINS, DTINS) " &
-                 "VALUES ('Hello', '<p>Hi <img src=""cid:logo""></p>', 0, 'a@x.it|b@x.it', 'c@x.it', 'd@x.it', 2, @state, @user, @date)",
-                 "@state", state, "@user", user, "@date", Date.Now)
+                 "VALUES ('Hello', @body, @rtf, 'a@x.it|b@x.it', 'c@x.it', 'd@x.it', 2, @state, @user, @date)",
+                 "@body", If(rtf, "<p>Hi <img src=""cid:logo""></p>"), "@rtf", rtf IsNot Nothing, "@state", state, "@user", user, "@date", Date.Now)
     Return DirectCast(_servers.Sql(_database, "SELECT MAX(RECORD_ID) AS ID FROM SYS_MCL").Rows(0)(0), Integer)
+  End Function
+
+  ''' <summary>Writes a file in a folder of the mail under the user's and queues it as the mail's attachment.</summary>
+  Private Function Attach(id As Integer, name As String, Optional contentId As String = "") As String
+    Dim attachment = Path.Combine(_home, "files", "MARIO", "m" & id, name)
+    Directory.CreateDirectory(Path.GetDirectoryName(attachment))
+    File.WriteAllText(attachment, "PNG")
+    _servers.Sql(_database, "INSERT INTO SYS_MCA (IDMCL, MCFIL, MCCID) VALUES (@id, @file, @cid)", "@id", id, "@file", attachment, "@cid", contentId)
+    Return attachment
   End Function
 
   Private Function States() As String
@@ -48,15 +58,12 @@ Public Class MailClientTests
 
   <Fact>
   Public Sub QueuedMailsAreSentWithTheirAttachmentsAndMarked()
-    Dim id = Mail(1)
-    Dim attachment = Path.Combine(_home, "files", "MARIO", "m1", "logo.png")
-    Directory.CreateDirectory(Path.GetDirectoryName(attachment))
-    File.WriteAllText(attachment, "PNG")
-    _servers.Sql(_database, "INSERT INTO SYS_MCA (IDMCL, MCFIL, MCCID) VALUES (@id, @file, 'logo')", "@id", id, "@file", attachment)
+    Dim attachment = Attach(Mail(1), "logo.png", "logo")
 
     Dim process = Start("-u mario")
 
     Assert.True(process.WaitForExit(60000), "the program did not end by itself")
+    Assert.Equal(0, process.ExitCode)
     Assert.Equal("3", States())
     Dim eml = Assert.Single(Sent())
     For Each header In {"To: ""a@x.it"" <a@x.it>, ""b@x.it"" <b@x.it>", "Cc: ""c@x.it"" <c@x.it>", "Bcc: d@x.it", "Subject: Hello", "Importance: high", "Content-ID: <logo>", "<p>Hi <img src=""cid:logo""></p>"}
@@ -78,7 +85,7 @@ Public Class MailClientTests
   Public Sub FailuresCountDownToDiscardAndFailedMailsAreRetriedFirst()
     Mail(1)
     Mail(-3)
-    Mail(-1)
+    Attach(Mail(-1, rtf:="{\rtf1\ansi Hello \b bold\b0}"), "notes.txt")
     Mail(3)
     Mail(1, "luigi")
 
@@ -88,6 +95,8 @@ Public Class MailClientTests
     Assert.True(process.WaitForExit(60000), "the program did not end by itself")
     Assert.Equal("3 4 3 3 1", States())
     Assert.Equal(2, Sent.Length)
+    ' The rich text body stands in its own text/rtf part, after a boundary line, beside the attachment.
+    Assert.Matches("(?im)^--\S+\r?\ncontent-type: text/rtf[^\n]*\n([^\r\n]+\r?\n)*\r?\n\{\\rtf1\\ansi Hello \\b bold\\b0\}", Sent.Single(Function(eml) eml.Contains("notes.txt")))
   End Sub
 
   <Fact>

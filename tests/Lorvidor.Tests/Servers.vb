@@ -4,7 +4,7 @@ Imports System.Net.Sockets
 
 ''' <summary>
 ''' Starts what the tests run against: the SQL Server stand-in, moto's S3 server, the Slack stand-in
-''' and, where no display is set, Xvfb. Runs the built programs under Mono.
+''' and, where no display is set, Xvfb with a system tray (trayer). Runs the built programs under Mono.
 ''' </summary>
 Public Class Servers
   Implements IDisposable
@@ -20,7 +20,7 @@ Public Class Servers
 
   Public Sub New()
     Root = AppDomain.CurrentDomain.BaseDirectory
-    While Not File.Exists(Path.Combine(Root, "BackEnd.sln"))
+    While Not File.Exists(Path.Combine(Root, "BackEnd.slnx"))
       Root = Path.GetDirectoryName(Root.TrimEnd("/"c))
     End While
     Directory.CreateDirectory(DataFolder)
@@ -34,6 +34,8 @@ Public Class Servers
     If String.IsNullOrEmpty(_display) Then
       _display = ":" & (100 + SqlPort Mod 500)
       Start("Xvfb", _display, 0)
+      Threading.Thread.Sleep(1000)
+      Start("trayer", $"--display={_display} --edge top --align right --widthtype pixel --width 100 --height 32", 0)
       Threading.Thread.Sleep(1000)
     End If
   End Sub
