@@ -103,7 +103,7 @@ Module Main
         Dim backup_compression_script As New Text.StringBuilder
         backup_compression_script.AppendLine("SELECT ISNULL((SELECT value FROM sys.configurations WHERE name = 'backup compression default'), -1)")
         Using command = New System.Data.SqlClient.SqlCommand(backup_compression_script.ToString, connection)
-          backup_compression = Convert.ToInt32(sqlHandler.ExecuteScalar(command)) <> -1
+          backup_compression = Convert.ToInt32(sqlHandler.ExecuteScalar(command)) = 1
         End Using
 
         ' Create backup.
@@ -187,21 +187,12 @@ Module Main
 
           ' Upload file.
           Using s3Client As New AmazonS3Client(_awsAccessKey, _awsSecretAccessKey, s3Config)
-            UploadFileAsync(consoleLog, backup_path, s3Client, _awsBucketName, folderName).Wait()
+            UploadFileAsync(consoleLog, backup_path, s3Client, _awsBucketName, folderName).GetAwaiter().GetResult()
 
             Dim uploadPathUrl As String = String.Format("s3://s3-{0}.amazonaws.com/{1}/{2}", _awsRegionName, _awsBucketName, folderName)
 
-            ' Remove backup.
-            backup_script.Clear()
-            backup_script.AppendLine("exec sp_configure 'xp_cmdshell', 1;")
-            backup_script.AppendLine("reconfigure;")
-            backup_script.AppendLine("DECLARE @command AS nvarchar(4000) = 'del ""' + @backup_path + '""';")
-            backup_script.AppendLine("exec xp_cmdshell @command;")
-            Using command = New System.Data.SqlClient.SqlCommand(backup_script.ToString, connection)
-              command.Parameters.AddWithValue("@backup_path", backup_path)
-              sqlHandler.ExecuteNonQuery(command)
-
-            End Using
+            ' Remove backup, from the same path the upload has just read.
+            IO.File.Delete(backup_path)
 
             consoleLog.Information(New Log.Message("Backup completed!").Append("database", connection.Database).Append(uploadPathUrl))
 
@@ -237,6 +228,7 @@ Module Main
 
     Catch ex As AmazonS3Exception
       pool.Error(New Log.Message("Error uploading file!"), ex)
+      System.Environment.Exit(1)
 
     Catch ex As ArgumentException
       pool.Error(New Log.Message("Argument exception!"), ex)
@@ -256,6 +248,8 @@ Module Main
 
   Private Async Function UploadFileAsync(consoleLog As Log.Log, filePath As String, s3Client As IAmazonS3, bucketName As String, keyName As String) As Task
     Dim fileSize As Long = New IO.FileInfo(filePath).Length
+    ' S3 takes at most 10000 parts.
+    Dim partSize As Long = Math.Max(_partSize, (fileSize + 9999) \ 10000)
 
     Dim uploadResponses As New List(Of UploadPartResponse)
 
@@ -274,13 +268,13 @@ Module Main
       Dim partNumber As Integer = 1
       Dim lastPercentageWritten As Double = 0.0
 
-      While (filePosition <= fileSize)
+      While (filePosition < fileSize)
         Dim uploadRequest As New UploadPartRequest With {
               .BucketName = bucketName,
               .Key = keyName,
               .UploadId = initResponse.UploadId,
               .PartNumber = partNumber,
-              .PartSize = _partSize,
+              .PartSize = partSize,
               .FilePosition = filePosition,
               .FilePath = filePath
           }
@@ -297,7 +291,7 @@ Module Main
         ' Upload part and add response to our list.
         uploadResponses.Add(Await s3Client.UploadPartAsync(uploadRequest))
 
-        filePosition += _partSize
+        filePosition += partSize
         partNumber += 1
       End While
 

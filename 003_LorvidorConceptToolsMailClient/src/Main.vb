@@ -215,13 +215,15 @@ Public Class Main
 
                     For Each row As DataRow In data.Rows
 
+                        Dim session As Redemption.RDOSession = Nothing
+
                         Try
 
                             Log.Debug(New Message("Sending new mail").Append("id", row("RECORD_ID").ToString))
 
                             ' A new session is opened for every mail, so a logon failure only
-                            ' fails that row.
-                            Dim session As New Redemption.RDOSession
+                            ' fails that row; it is logged off once the mail is done.
+                            session = New Redemption.RDOSession
                             Log.Debug(New Message("Redemption session initialized").Append("version", session.Version))
 
                             session.Logon(Me._outlookProfile)
@@ -333,6 +335,8 @@ Public Class Main
                             ' Logging as Error sets _onError, so the window stays open after the
                             ' run.
                             Log.Error(New Message("Errore critico durante l'invio dell'email!").Append("id", row("RECORD_ID").ToString), ex)
+                        Finally
+                            If session IsNot Nothing AndAlso session.LoggedOn Then session.Logoff
                         End Try
 
                     Next

@@ -36,6 +36,16 @@ Public Class RDOSession
     LastProfile = folder
   End Sub
 
+  Public ReadOnly Property LoggedOn As Boolean
+    Get
+      Return _profile IsNot Nothing
+    End Get
+  End Property
+
+  Public Sub Logoff()
+    _profile = Nothing
+  End Sub
+
   Public Function GetDefaultFolder(FolderType As rdoDefaultFolders) As RDOFolder
     Return New RDOFolder(Path.Combine(_profile, "Outbox"))
   End Function

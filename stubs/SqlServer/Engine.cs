@@ -1,6 +1,7 @@
 // The T-SQL side of the SQL Server stand-in: runs a batch statement by statement. Plain SELECT,
 // INSERT, UPDATE, DELETE and CREATE TABLE go to SQLite; variables, IF/ELSE, BEGIN/END, EXEC of
-// xp_regread, xp_fileexist, xp_cmdshell and sp_configure, BACKUP DATABASE and RAISERROR are run here.
+// xp_regread and xp_fileexist, BACKUP DATABASE and RAISERROR are run here. BACKUP copies the database
+// file, so, as on an edition without backup compression, WITH COMPRESSION is refused.
 using System.Globalization;
 using System.Text;
 using System.Text.RegularExpressions;
@@ -88,7 +89,7 @@ public sealed class Engine : IDisposable
     private static readonly HashSet<string> StatementKeywords = new(StringComparer.OrdinalIgnoreCase)
     {
         "SELECT", "INSERT", "UPDATE", "DELETE", "CREATE", "DECLARE", "SET", "IF", "ELSE", "BEGIN", "END",
-        "EXEC", "EXECUTE", "BACKUP", "RAISERROR", "RECONFIGURE",
+        "EXEC", "EXECUTE", "BACKUP", "RAISERROR",
     };
 
     private readonly string _dataFolder;
@@ -112,7 +113,7 @@ public sealed class Engine : IDisposable
         _db.Open();
         _db.CreateFunction("RIGHT", (string text, long count) => text == null ? null : text.Length <= count ? text : text[^(int)count..]);
         NonQuery("ATTACH DATABASE ':memory:' AS sys; CREATE TABLE sys.configurations (name NVARCHAR(128), value INT);" +
-                 "INSERT INTO sys.configurations VALUES ('backup compression default', 0), ('xp_cmdshell', 0);", []);
+                 "INSERT INTO sys.configurations VALUES ('backup compression default', 0);", []);
     }
 
     public void Dispose() => _db.Dispose();
@@ -244,7 +245,6 @@ public sealed class Engine : IDisposable
                 break;
             case "BACKUP": Backup(tokens); break;
             case "RAISERROR": RaiseError(tokens); break;
-            case "RECONFIGURE": break;
             default: throw new SqlError($"Incorrect syntax near '{tokens[0].Text}'.", 15, 102);
         }
     }
@@ -315,16 +315,6 @@ public sealed class Engine : IDisposable
                 var parent = path == null ? null : Path.GetDirectoryName(path.TrimEnd('/'));
                 return ([("File Exists", SqlType.Bit), ("File is a Directory", SqlType.Bit), ("Parent Directory Exists", SqlType.Bit)],
                     [[path != null && File.Exists(path), path != null && Directory.Exists(path), parent != null && Directory.Exists(parent)]]);
-            case "sp_configure":
-                NonQuery("UPDATE sys.configurations SET value = @value WHERE name = @name", [("@name", Argument(0)), ("@value", Argument(1))]);
-                return (null, null);
-            case "xp_cmdshell":
-                var command = Regex.Match(Argument(0)?.ToString() ?? "", "^del \"(.+)\"$", RegexOptions.IgnoreCase);
-                if (!command.Success) throw new SqlError("This stand-in's xp_cmdshell runs only: del \"path\".");
-                var file = HostPath(command.Groups[1].Value);
-                var output = File.Exists(file) ? null : "Could Not Find " + command.Groups[1].Value;
-                File.Delete(file);
-                return ([("output", SqlType.NVarChar)], [[output]]);
             default:
                 throw new SqlError($"Could not find stored procedure '{procedure}'.", 16, 2812);
         }
@@ -342,6 +332,8 @@ public sealed class Engine : IDisposable
         var folder = Path.GetDirectoryName(path);
         if (string.IsNullOrEmpty(folder) || !Directory.Exists(folder))
             throw new SqlError($"Cannot open backup device '{path}'. Operating system error 3(The system cannot find the path specified.).", 16, 3201);
+        if (with >= 0 && tokens.Skip(with).Any(t => t.Is("COMPRESSION")))
+            throw new SqlError("BACKUP DATABASE WITH COMPRESSION is not supported on this edition.", 16, 1844);
         File.Copy(FilePath(database), path, true);
     }
 
