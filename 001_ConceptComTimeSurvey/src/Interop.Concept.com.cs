@@ -35,12 +35,11 @@ namespace ConceptComTimeSurvey
 
         private void Init()
         { 
-            System.Runtime.InteropServices.ComTypes.IConnectionPoint tmp;
-            System.Guid tmp2;
-            tmp2 = new System.Guid(new byte[] { 138, 17, 0, 48, 5, 188, 251, 76, 147, 133, 231, 218, 27, 92, 94, 210 });
-            this.m_ConnectionPointContainer.FindConnectionPoint(ref tmp2, out tmp);
+            System.Runtime.InteropServices.ComTypes.IConnectionPoint connectionPoint;
+            System.Guid eventsGuid = new System.Guid(new byte[] { 138, 17, 0, 48, 5, 188, 251, 76, 147, 133, 231, 218, 27, 92, 94, 210 });
+            this.m_ConnectionPointContainer.FindConnectionPoint(ref eventsGuid, out connectionPoint);
             
-            this.m_ConnectionPoint = (System.Runtime.InteropServices.ComTypes.IConnectionPoint)tmp;
+            this.m_ConnectionPoint = connectionPoint;
             this.m_aEventSinkHelpers = new System.Collections.ArrayList();
         }
 
@@ -55,13 +54,13 @@ namespace ConceptComTimeSurvey
                     this.Init();
                 }
 
-                __cptTimeSurveyQty_SinkHelper tmp = new __cptTimeSurveyQty_SinkHelper();
+                __cptTimeSurveyQty_SinkHelper sinkHelper = new __cptTimeSurveyQty_SinkHelper();
                 int cookie = 0;
-                this.m_ConnectionPoint.Advise(tmp, out cookie);
+                this.m_ConnectionPoint.Advise(sinkHelper, out cookie);
                 
-                tmp.m_dwCookie = cookie;
-                tmp.m_ChangeRilRightDelegate = value;
-                this.m_aEventSinkHelpers.Add(tmp);
+                sinkHelper.m_dwCookie = cookie;
+                sinkHelper.m_ChangeRilRightDelegate = value;
+                this.m_aEventSinkHelpers.Add(sinkHelper);
             }
             finally
             {
@@ -84,15 +83,15 @@ namespace ConceptComTimeSurvey
 
                 for (int i = 0; i < cnt; i++)
                 { 
-                    __cptTimeSurveyQty_SinkHelper tmp = (__cptTimeSurveyQty_SinkHelper)this.m_aEventSinkHelpers[i];
+                    __cptTimeSurveyQty_SinkHelper sinkHelper = (__cptTimeSurveyQty_SinkHelper)this.m_aEventSinkHelpers[i];
 
-                    if ((tmp.m_ChangeRilRightDelegate == null) || (((System.Delegate)tmp.m_ChangeRilRightDelegate).Equals(value) == false))
+                    if ((sinkHelper.m_ChangeRilRightDelegate == null) || (sinkHelper.m_ChangeRilRightDelegate.Equals(value) == false))
                     { 
                         continue;
                     }
 
                     this.m_aEventSinkHelpers.RemoveAt(i);
-                    this.m_ConnectionPoint.Unadvise(tmp.m_dwCookie);
+                    this.m_ConnectionPoint.Unadvise(sinkHelper.m_dwCookie);
 
                     if (cnt <= 1)
                     { 

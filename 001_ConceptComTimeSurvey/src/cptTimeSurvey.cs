@@ -50,7 +50,7 @@ namespace ConceptComTimeSurvey
     /// <summary>The managed form of __cptTimeSurveyQty, joined to it through __cptTimeSurveyQty_EventProvider.</summary>
     [ComEventInterface(typeof(__cptTimeSurveyQty), typeof(__cptTimeSurveyQty_EventProvider))]
     [ComVisible(false)]
-    [TypeLibType((short)16)]
+    [TypeLibType(TypeLibTypeFlags.FHidden)]
     public interface __cptTimeSurveyQty_Event
     {
         event __cptTimeSurveyQty_ChangeRilRightEventHandler ChangeRilRight;

@@ -1,6 +1,6 @@
 namespace ConceptComTimeSurvey {
     [System.Diagnostics.DebuggerNonUserCode]
-    [System.Runtime.InteropServices.TypeLibType(((short)(2)))]
+    [System.Runtime.InteropServices.TypeLibType(System.Runtime.InteropServices.TypeLibTypeFlags.FCanCreate)]
     [System.Runtime.InteropServices.ComImport()]
     [System.Runtime.InteropServices.Guid("85C921EB-862A-4AF7-ABC4-5FBD9F81648B")]
     [System.Runtime.InteropServices.ClassInterface(System.Runtime.InteropServices.ClassInterfaceType.None)]

@@ -1,6 +1,6 @@
 namespace ConceptComTimeSurvey {
     [System.Diagnostics.DebuggerNonUserCode()]
-    [System.Runtime.InteropServices.TypeLibType(((short)(2)))]
+    [System.Runtime.InteropServices.TypeLibType(System.Runtime.InteropServices.TypeLibTypeFlags.FCanCreate)]
     [System.Runtime.InteropServices.ComImport()]
     [System.Runtime.InteropServices.Guid("22CA9213-8C1E-4E4D-8A9C-3B74180335F2")]
     [System.Runtime.InteropServices.ClassInterface(System.Runtime.InteropServices.ClassInterfaceType.None)]

@@ -2,7 +2,7 @@ namespace ConceptComTimeSurvey {
     [System.Diagnostics.DebuggerNonUserCode()]
     [System.Runtime.InteropServices.ComImport()]
     [System.Runtime.InteropServices.Guid("242CE203-5485-4B60-B8F0-7341F84AF9B8")]
-    [System.Runtime.InteropServices.TypeLibType(((short)(2)))]
+    [System.Runtime.InteropServices.TypeLibType(System.Runtime.InteropServices.TypeLibTypeFlags.FCanCreate)]
     [System.Runtime.InteropServices.ClassInterface(System.Runtime.InteropServices.ClassInterfaceType.None)]
     public class cptTimeSurveyObjClass : _cptTimeSurveyObj, ConceptComTimeSurvey.cptTimeSurveyObj {
         

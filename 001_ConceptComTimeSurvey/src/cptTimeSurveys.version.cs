@@ -6,7 +6,7 @@ namespace ConceptComTimeSurvey
 {
     [Guid("1663F56C-0F1F-42A5-9E53-D1D9B814F5C9")]
     [ComConversionLoss]
-    [TypeLibType((short)16)]
+    [TypeLibType(TypeLibTypeFlags.FHidden)]
     [ComImport]
     public interface cptTimeSurvey___v0
     {

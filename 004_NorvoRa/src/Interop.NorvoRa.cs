@@ -23,9 +23,9 @@ namespace NorvoRa
 
     /// <summary>Event Interface</summary>
     [ComImport]
-    [TypeLibType((short)4240)]
+    [TypeLibType(4240)]
     [Guid("B0315877-A3E1-4349-9E74-0283376B3C5A")]
-    [InterfaceType((short)2)]
+    [InterfaceType(ComInterfaceType.InterfaceIsIDispatch)]
     public interface __xnErrors
     {
         /// <summary>
@@ -47,9 +47,9 @@ namespace NorvoRa
     /// </summary>
     [Guid("870F597B-A997-4652-98CF-B81266D0E99F")]
     [ComSourceInterfaces("NorvoRa.__xnErrors\0\0")]
-    [ClassInterface((short)0)]
+    [ClassInterface(ClassInterfaceType.None)]
     [ComImport]
-    [TypeLibType((short)2)]
+    [TypeLibType(TypeLibTypeFlags.FCanCreate)]
     public class xnErrorsClass : _xnErrors, xnErrors, __xnErrors_Event
     {
         /// <summary>
@@ -77,7 +77,7 @@ namespace NorvoRa
     }
 
     [ComImport]
-    [TypeLibType((short)16)]
+    [TypeLibType(TypeLibTypeFlags.FHidden)]
     [Guid("BC623D0E-C08D-41B2-9067-8463919AA62B")]
     public interface xnErrors___v0
     {
@@ -298,7 +298,7 @@ namespace NorvoRa
     #region xnErrors Default Interfaces
 
     [Guid("DCAB2543-E691-4D33-879D-BA5BA2D9BE07")]
-    [TypeLibType((short)4304)]
+    [TypeLibType(4304)]
     [ComImport]
     public interface _xnErrors
     {
@@ -359,17 +359,17 @@ namespace NorvoRa
 
         private void Init()
         {
-            IConnectionPoint tmp;
+            IConnectionPoint connectionPoint;
             // Init runs lazily from add_OnError, so the connection point is looked up only when
             // the first handler subscribes. The IConnectionPointContainer binding reports a failed
             // lookup as an exception, which leaves m_ConnectionPoint null so the next subscription
             // tries again.
             Guid SrcItf = new Guid(new byte[] { 0x77, 0x58, 0x31, 0xB0, 0xE1, 0xA3, 0x49, 0x43, 0x9E, 0x74, 0x02, 0x83, 0x37, 0x6B, 0x3C, 0x5A });
-            this.m_ConnectionPointContainer.FindConnectionPoint(ref SrcItf, out tmp);
+            this.m_ConnectionPointContainer.FindConnectionPoint(ref SrcItf, out connectionPoint);
 
             // The sink list is created together with the connection point. remove_OnError treats a
             // null list as having no subscriptions.
-            this.m_ConnectionPoint = tmp;
+            this.m_ConnectionPoint = connectionPoint;
             this.m_aEventSinkHelpers = new System.Collections.ArrayList();
         }
         /// <summary>
@@ -387,16 +387,16 @@ namespace NorvoRa
                 {
                     this.Init();
                 }
-                __xnErrors_SinkHelper ___xnErrors_SinkHelper = new __xnErrors_SinkHelper();
+                __xnErrors_SinkHelper sinkHelper = new __xnErrors_SinkHelper();
                 int dwCookie;
                 // If Advise throws, the sink is never added to the list. The list therefore only
                 // ever holds sinks that have a valid cookie.
-                this.m_ConnectionPoint.Advise(___xnErrors_SinkHelper, out dwCookie);
-                ___xnErrors_SinkHelper.m_dwCookie = dwCookie;
+                this.m_ConnectionPoint.Advise(sinkHelper, out dwCookie);
+                sinkHelper.m_dwCookie = dwCookie;
                 // The delegate is set after Advise returns. An event that arrives in between hits
                 // the sink's null check and is dropped rather than throwing.
-                ___xnErrors_SinkHelper.m_OnErrorDelegate = value;
-                this.m_aEventSinkHelpers.Add(___xnErrors_SinkHelper);
+                sinkHelper.m_OnErrorDelegate = value;
+                this.m_aEventSinkHelpers.Add(sinkHelper);
             }
         }
         /// <summary>
@@ -417,13 +417,13 @@ namespace NorvoRa
                     {
                         do
                         {
-                            __xnErrors_SinkHelper ___xnErrors_SinkHelper = (__xnErrors_SinkHelper)this.m_aEventSinkHelpers[i];
-                            if (___xnErrors_SinkHelper.m_OnErrorDelegate != null && ___xnErrors_SinkHelper.m_OnErrorDelegate.Equals(value))
+                            __xnErrors_SinkHelper sinkHelper = (__xnErrors_SinkHelper)this.m_aEventSinkHelpers[i];
+                            if (sinkHelper.m_OnErrorDelegate != null && sinkHelper.m_OnErrorDelegate.Equals(value))
                             {
                                 this.m_aEventSinkHelpers.RemoveAt(i);
                                 // Unadvise uses the cookie saved when this sink was advised.
                                 // Reusing another sink's cookie would detach the wrong subscriber.
-                                this.m_ConnectionPoint.Unadvise(___xnErrors_SinkHelper.m_dwCookie);
+                                this.m_ConnectionPoint.Unadvise(sinkHelper.m_dwCookie);
                                 // A count of 1 means the sink just removed was the last one. The
                                 // connection point is then released and both fields are cleared,
                                 // so the next add_OnError runs Init again.

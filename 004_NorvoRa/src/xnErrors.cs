@@ -14,7 +14,7 @@ namespace NorvoRa
     /// <summary>The managed form of __xnErrors, joined to it through __xnErrors_EventProvider.</summary>
     [ComEventInterface(typeof(__xnErrors), typeof(__xnErrors_EventProvider))]
     [ComVisible(false)]
-    [TypeLibType((short)16)]
+    [TypeLibType(TypeLibTypeFlags.FHidden)]
     public interface __xnErrors_Event
     {
         event __xnErrors_OnErrorEventHandler OnError;

@@ -4,7 +4,7 @@ namespace WelraVan
     using System.Runtime.CompilerServices;
     using System.Runtime.InteropServices;
 
-    [Guid("66DDB199-026E-483A-8D63-4F779552A9BA"), TypeLibType((short) 11), ComImport, ClassInterface((short) 0)]
+    [Guid("66DDB199-026E-483A-8D63-4F779552A9BA"), TypeLibType(TypeLibTypeFlags.FAppObject | TypeLibTypeFlags.FCanCreate | TypeLibTypeFlags.FPreDeclId), ComImport, ClassInterface(ClassInterfaceType.None)]
     public class xnMiscClass : _xnMisc, xnMisc
     {
         [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime)]
@@ -171,7 +171,7 @@ namespace WelraVan
         public extern virtual bool xnSetDefaultPrinter([In, MarshalAs(UnmanagedType.BStr)] string sPrinterName);
     }
 
-    [Guid("943D5B3C-BCBC-4193-B60C-72E81B11572E"), TypeLibType((short) 2), ComImport, ClassInterface((short) 0)]
+    [Guid("943D5B3C-BCBC-4193-B60C-72E81B11572E"), TypeLibType(TypeLibTypeFlags.FCanCreate), ComImport, ClassInterface(ClassInterfaceType.None)]
     public class xnModalFormClass : _xnModalForm, xnModalForm, SSubTimer6._ISubclass
     {
         [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime)]

@@ -4,7 +4,7 @@ namespace WelraVan {
     using System.Runtime.InteropServices;
     
     
-    [TypeLibType(((short)(TypeLibTypeFlags.FAppObject | TypeLibTypeFlags.FCanCreate | TypeLibTypeFlags.FPreDeclId)))]
+    [TypeLibType(TypeLibTypeFlags.FAppObject | TypeLibTypeFlags.FCanCreate | TypeLibTypeFlags.FPreDeclId)]
     [Guid("C74D69BA-494E-43AF-B3B3-F12147490E81")]
     [ClassInterface(ClassInterfaceType.None)]
     [ComImport()]
@@ -33,7 +33,7 @@ namespace WelraVan {
         public virtual extern  void xnXPBalloonTip([In()] [MarshalAs(UnmanagedType.IDispatch)] object targetTextBox, [In()] [MarshalAs(UnmanagedType.BStr)] string Title, [In()] [MarshalAs(UnmanagedType.BStr)] string Text, [In()] xn_eBallontipIcons tipIcon, [In()] bool UseMousePosition=false);
     }
     
-    [TypeLibType(((short)(TypeLibTypeFlags.FHidden)))]
+    [TypeLibType(TypeLibTypeFlags.FHidden)]
     [Guid("736C7BFA-9609-4BB1-8E76-123C3102EFC7")]
     [ComImport()]
     public interface xnBalloons___v0 {
@@ -61,7 +61,7 @@ namespace WelraVan {
         void xnXPBalloonTip([In()] [MarshalAs(UnmanagedType.IDispatch)] object targetTextBox, [In()] [MarshalAs(UnmanagedType.BStr)] string Title, [In()] [MarshalAs(UnmanagedType.BStr)] string Text, [In()] xn_eBallontipIcons tipIcon, [In()] bool UseMousePosition=false);
     }
     
-    [TypeLibType(((short)(TypeLibTypeFlags.FAppObject | TypeLibTypeFlags.FCanCreate | TypeLibTypeFlags.FPreDeclId)))]
+    [TypeLibType(TypeLibTypeFlags.FAppObject | TypeLibTypeFlags.FCanCreate | TypeLibTypeFlags.FPreDeclId)]
     [Guid("EBB25FAC-592F-421B-90BC-40C43032BCA2")]
     [ClassInterface(ClassInterfaceType.None)]
     [ComImport()]
@@ -92,7 +92,7 @@ namespace WelraVan {
         public virtual extern  Array xnBase64Decode([In()] [MarshalAs(UnmanagedType.BStr)] string s);
     }
     
-    [TypeLibType(((short)(TypeLibTypeFlags.FCanCreate)))]
+    [TypeLibType(TypeLibTypeFlags.FCanCreate)]
     [Guid("1B49772C-283E-41A2-846A-48BACCD5F88B")]
     [ClassInterface(ClassInterfaceType.None)]
     [ComImport()]

@@ -3,7 +3,7 @@ namespace WelraVan {
 
     [global::System.Runtime.InteropServices.ComImportAttribute()]
     [global::System.Runtime.InteropServices.GuidAttribute("B003D606-7959-415A-A60E-011783885747")]
-    [global::System.Runtime.InteropServices.TypeLibTypeAttribute(((short)(4304)))]
+    [global::System.Runtime.InteropServices.TypeLibTypeAttribute(4304)]
     public interface _xnBalloons {
         
         [global::System.Runtime.CompilerServices.MethodImplAttribute(global::System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]

@@ -3,7 +3,7 @@ namespace WelraVan {
 
     [global::System.Runtime.InteropServices.ComImportAttribute()]
     [global::System.Runtime.InteropServices.GuidAttribute("7FFBDC22-6606-4B02-B11A-0A5BBF3118E6")]
-    [global::System.Runtime.InteropServices.TypeLibTypeAttribute(((short)(4304)))]
+    [global::System.Runtime.InteropServices.TypeLibTypeAttribute(4304)]
     public interface _xnBase64Coder {
         
         [global::System.Runtime.CompilerServices.MethodImplAttribute(global::System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]

@@ -3,7 +3,7 @@ namespace WelraVan {
 
     [global::System.Runtime.InteropServices.ComImportAttribute()]
     [global::System.Runtime.InteropServices.GuidAttribute("FA5FE578-02D9-4558-8E82-BA6B263A9ED3")]
-    [global::System.Runtime.InteropServices.TypeLibTypeAttribute(((short)(4304)))]
+    [global::System.Runtime.InteropServices.TypeLibTypeAttribute(4304)]
     public interface _xnCollection {
 
         [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]

@@ -59,58 +59,58 @@ namespace WelraVan{
 		public __xnDialogs_DialogCloseEventHandler m_DialogCloseDelegate;
 		public Int32 m_dwCookie;
 
-		public void WMCommand(int a, ref int b, ref int c)
+		public void WMCommand(int hDlg, ref int wParam, ref int lParam)
 		{
 			if (this.m_WMCommandDelegate == null)
 			{ 
 				return; 
 			}
-			this.m_WMCommandDelegate(a, ref b, ref c);
+			this.m_WMCommandDelegate(hDlg, ref wParam, ref lParam);
 		}
 
-		public void InitDialog(int a)
+		public void InitDialog(int hDlg)
 		{
 			if (this.m_InitDialogDelegate == null)
 			{ 
 				return; 
 			}
-			this.m_InitDialogDelegate(a);
+			this.m_InitDialogDelegate(hDlg);
 		}
 
-		public void FileChange(int a)
+		public void FileChange(int hDlg)
 		{
 			if (this.m_FileChangeDelegate == null)
 			{ 
 				return; 
 			}
-			this.m_FileChangeDelegate(a);
+			this.m_FileChangeDelegate(hDlg);
 		}
 
-		public void FolderChange(int a)
+		public void FolderChange(int hDlg)
 		{
 			if (this.m_FolderChangeDelegate == null)
 			{ 
 				return; 
 			}
-			this.m_FolderChangeDelegate(a);
+			this.m_FolderChangeDelegate(hDlg);
 		}
 
-		public void DialogOK(ref bool a)
+		public void DialogOK(ref bool bCancel)
 		{
 			if (this.m_DialogOKDelegate == null)
 			{ 
 				return; 
 			}
-			this.m_DialogOKDelegate(ref a);
+			this.m_DialogOKDelegate(ref bCancel);
 		}
 
-		public void TypeChange(int a)
+		public void TypeChange(int hDlg)
 		{
 			if (this.m_TypeChangeDelegate == null)
 			{ 
 				return; 
 			}
-			this.m_TypeChangeDelegate(a);
+			this.m_TypeChangeDelegate(hDlg);
 		}
 
 		public void DialogClose()
@@ -148,7 +148,7 @@ namespace WelraVan{
 			
 			// Find the connection point.
 			this.m_ConnectionPointContainer.FindConnectionPoint(ref tmpGUID, out tempConnectionPoint);
-			this.m_ConnectionPoint = (System.Runtime.InteropServices.ComTypes.IConnectionPoint)tempConnectionPoint;
+			this.m_ConnectionPoint = tempConnectionPoint;
 			this.m_aEventSinkHelpers = new System.Collections.ArrayList();
 		}
 

@@ -81,7 +81,7 @@ namespace WelraVan
   // files do not give their IIDs, so these two Guids are new ones of this project.
   [ComImport]
   [Guid("9BEC52D8-1C10-480C-915D-D5C90096837E")]
-  [TypeLibType((short)4304)]
+  [TypeLibType(4304)]
   public interface _xnDialogs
   {
     [DispId(1745027094)]
@@ -204,7 +204,7 @@ namespace WelraVan
 
   [ComImport]
   [Guid("399B5430-DE0A-409D-880D-D16E93BB8049")]
-  [TypeLibType((short)4304)]
+  [TypeLibType(4304)]
   public interface _xnExcel
   {
     [DispId(1610809344)]
@@ -234,7 +234,7 @@ namespace WelraVan
   /// </summary>
   [ComEventInterface(typeof(__xnDialogs), typeof(__xnDialogs_EventProvider))]
   [ComVisible(false)]
-  [TypeLibType((short)16)]
+  [TypeLibType(TypeLibTypeFlags.FHidden)]
   public interface __xnDialogs_Event
   {
     event __xnDialogs_WMCommandEventHandler __xnDialogs_Event_WMCommand;
@@ -319,7 +319,7 @@ namespace WelraVan
   /// <summary>The managed form of __xnTimer, joined to it through __xnTimer_EventProvider.</summary>
   [ComEventInterface(typeof(__xnTimer), typeof(__xnTimer_EventProvider))]
   [ComVisible(false)]
-  [TypeLibType((short)16)]
+  [TypeLibType(TypeLibTypeFlags.FHidden)]
   public interface __xnTimer_Event
   {
     event __xnTimer_OnTimerEventHandler OnTimer;
