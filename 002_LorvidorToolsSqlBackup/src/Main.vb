@@ -118,7 +118,7 @@ Module Main
           backup_script.AppendLine("EXEC xp_regread 'HKEY_LOCAL_MACHINE', 'SOFTWARE\Exenet', 'NetworkPath', @backup_path OUTPUT;")
           backup_script.AppendLine("IF @backup_path IS NULL EXEC xp_regread 'HKEY_LOCAL_MACHINE', 'SOFTWARE\Wow6432Node\Exenet', 'NetworkPath', @backup_path OUTPUT;")
           backup_script.AppendLine("IF RIGHT(@backup_path, 1) <> '\' SET @backup_path = @backup_path + '\';")
-          backup_script.AppendFormat("SET @backup_path = @backup_path + 'Backup\';").AppendLine()
+          backup_script.AppendLine("SET @backup_path = @backup_path + 'Backup\';")
 
         End If
 
@@ -177,7 +177,7 @@ Module Main
           ' Write log message.
           consoleLog.Information(New Log.Message("Upload in progress...").Append("file", backup_path))
 
-          Dim folderName As String = IO.Path.Combine(uploadPath, IO.Path.GetFileName(backup_path)).Replace("\", "/")
+          Dim keyName As String = IO.Path.Combine(uploadPath, IO.Path.GetFileName(backup_path)).Replace("\", "/")
 
           ' Configure AWS client
           Dim s3Config As New AmazonS3Config() With {
@@ -187,9 +187,9 @@ Module Main
 
           ' Upload file.
           Using s3Client As New AmazonS3Client(_awsAccessKey, _awsSecretAccessKey, s3Config)
-            UploadFileAsync(consoleLog, backup_path, s3Client, _awsBucketName, folderName).GetAwaiter().GetResult()
+            UploadFileAsync(consoleLog, backup_path, s3Client, _awsBucketName, keyName).GetAwaiter().GetResult()
 
-            Dim uploadPathUrl As String = String.Format("s3://s3-{0}.amazonaws.com/{1}/{2}", _awsRegionName, _awsBucketName, folderName)
+            Dim uploadPathUrl As String = String.Format("s3://s3-{0}.amazonaws.com/{1}/{2}", _awsRegionName, _awsBucketName, keyName)
 
             ' Remove backup, from the same path the upload has just read.
             IO.File.Delete(backup_path)
@@ -281,7 +281,7 @@ Module Main
 
         ' Show a progress percentage.
         uploadRequest.StreamTransferProgress = Sub(ByVal sender As Object, ByVal e As StreamTransferProgressArgs)
-                                                 Dim currentPercentage As Double = If(fileSize > 0, CDbl(filePosition + e.TransferredBytes) / CDbl(fileSize), 0.0)
+                                                 Dim currentPercentage As Double = If(fileSize > 0, (filePosition + e.TransferredBytes) / fileSize, 0.0)
                                                  If currentPercentage > lastPercentageWritten + 5 / 100 Then
                                                    lastPercentageWritten = currentPercentage
                                                    consoleLog.Information(New Log.Message(String.Format("{0:##0%} uploaded...", lastPercentageWritten)))
@@ -303,8 +303,7 @@ Module Main
           }
       completeRequest.AddPartETags(uploadResponses)
 
-      Dim completeUploadResponse As CompleteMultipartUploadResponse =
-          Await s3Client.CompleteMultipartUploadAsync(completeRequest)
+      Await s3Client.CompleteMultipartUploadAsync(completeRequest)
 
     Catch
 

@@ -1,7 +1,6 @@
 Imports System.IO
 
 Imports Lorvidor.Core.Diagnostics.Log
-Imports Lorvidor.Core.Extensions.Data
 Imports Lorvidor.Database.SqlClient.SqlBuilder
 
 ''' <summary>
@@ -88,7 +87,7 @@ Public Class Main
 
     End Sub
 
-    Private Sub MainNotifyIcon_DoubleClick(sender As Object, e As EventArgs) Handles NotifyIcon.DoubleClick
+    Private Sub NotifyIcon_DoubleClick(sender As Object, e As EventArgs) Handles NotifyIcon.DoubleClick
         Me.ShowForm()
     End Sub
 
@@ -127,7 +126,7 @@ Public Class Main
 
             If messageFragment.Length > 0 Then
 
-                Dim newItem As ListViewItem = LogList.Items.Insert(0 + subOffset, messageFragment)
+                Dim newItem As ListViewItem = LogList.Items.Insert(subOffset, messageFragment)
 
                 If subOffset = 0 Then
                     Select Case type
